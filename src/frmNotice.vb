@@ -139,6 +139,9 @@ Public Class FrmNotice
             'サブディレクトリも通知する方を設定します。
             watcher(vIndex).IncludeSubdirectories = False
 
+            'イベントをフォームのスレッドで受け取ります（バルーン表示のため）。
+            watcher(vIndex).SynchronizingObject = Me
+
 
             '------------------------
             'イベントハンドラの設定。
