@@ -216,7 +216,9 @@ Public Class FrmNotice
 
         ' Compares the file's own write time with the last balloon time. Example: balloon at
         ' 12:00:00, write at 12:00:07 gives 7, ignored; write at 12:00:12 gives 12, shown.
-        If oInfo.LastWriteTime.Subtract(lastWriteTimeSav).TotalSeconds >= 10 Then
+        ' A deleted file has no write time (FileInfo gives 1601), so its event's time is used.
+        Dim dtWrite As DateTime = If(e.ChangeType = WatcherChangeTypes.Deleted, Now, oInfo.LastWriteTime)
+        If dtWrite.Subtract(lastWriteTimeSav).TotalSeconds >= 10 Then
             ' Resets to Now, not to the file time, so the next window starts from this moment.
             lastWriteTimeSav = Now
 
